@@ -1,0 +1,1 @@
+<%@ WebService Class="PayrollService.wsSalary, PayrollService" %>
