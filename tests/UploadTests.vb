@@ -191,4 +191,15 @@ Public Class UploadTests
         Assert.That(Modals.Seen.Skip(1), [Is].EqualTo({"Data karyawan dengan NIK No : 7777 tidak ada", "Terdapat data yang beda2", "Upload Data BPJS is Finished"}))
         Assert.That({Stored("Bpjs", "1002"), Stored("Bpjs", "7777")}, [Is].EqualTo({amount.ToString(), Nothing}))
     End Sub
+
+    <Test>
+    Public Sub Upload_WhenTheServiceFails_EndsTheWaitWithTheErrorAsMessage()
+        Dim bpjs As uiUploadbpjs = Open("bpjs")
+        bpjs.wsDataset.Url = "http://localhost:1/wsSalary.asmx"
+        Browse(Sheet("nik,value,description", "1001,1,x"))
+        bpjs.btn_Upload.PerformClick()
+
+        Assert.That(Modals.Seen.Last(), [Is].EqualTo("Upload Data BPJS is Finished"))
+        Assert.That(ServiceMessage(), [Is].Not.Empty.And.Not.Contains("stored"))
+    End Sub
 End Class

@@ -2,6 +2,7 @@
 # Builds everything, starts the payroll service stand-in and runs all tests under Xvfb.
 set -u
 cd "$(dirname "$0")/.."
+rm -f tests/bin/last-run.txt
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
 bash stubs/PayrollService/start.sh || exit 1
 export MONO_IOMAP=all LANG=C.UTF-8
