@@ -11,21 +11,25 @@ Imports System.Web.Services
 Public Class wsSalary
     Inherits WebService
 
-    Private Shared ReadOnly Payroll As DataSet = ReadData("payroll.xml", False)
-    Private Shared ReadOnly Stored As DataSet = ReadData(Path.Combine("App_Data", "stored.xml"), True)
+    Private Shared ReadOnly StoredFile As String = Path.Combine(HttpRuntime.AppDomainAppPath, "App_Data", "stored.xml")
+    Private Shared ReadOnly Payroll As DataSet = ReadData(Path.Combine(HttpRuntime.AppDomainAppPath, "payroll.xml"))
+    Private Shared ReadOnly Stored As DataSet = ReadStored()
 
-    Private Shared Function ReadData(ByVal name As String, ByVal stored As Boolean) As DataSet
+    Private Shared Function ReadData(ByVal file As String) As DataSet
         Dim data As New DataSet("Payroll")
-        Dim file As String = Path.Combine(HttpRuntime.AppDomainAppPath, name)
-        If stored AndAlso Not IO.File.Exists(file) Then
-            data.Tables.Add("Salary").Columns.Add("nik")
-            data.Tables("Salary").Columns.Add("component_id")
-            data.Tables("Salary").Columns.Add("amount", GetType(Decimal))
-            data.Tables.Add("Bpjs").Columns.Add("nik")
-            data.Tables("Bpjs").Columns.Add("amount", GetType(Decimal))
-        Else
-            data.ReadXml(file)
-        End If
+        data.ReadXml(file)
+        Return data
+    End Function
+
+    ' What earlier uploads stored, or empty tables before the first upload.
+    Private Shared Function ReadStored() As DataSet
+        If File.Exists(StoredFile) Then Return ReadData(StoredFile)
+        Dim data As New DataSet("Payroll")
+        data.Tables.Add("Salary").Columns.Add("nik")
+        data.Tables("Salary").Columns.Add("component_id")
+        data.Tables("Salary").Columns.Add("amount", GetType(Decimal))
+        data.Tables.Add("Bpjs").Columns.Add("nik")
+        data.Tables("Bpjs").Columns.Add("amount", GetType(Decimal))
         Return data
     End Function
 
@@ -105,8 +109,8 @@ Public Class wsSalary
                 saved("amount") = amount
                 lines.Add("NIK " & nik & " stored: " & amount.ToString(CultureInfo.InvariantCulture))
             Next
-            Directory.CreateDirectory(Path.Combine(HttpRuntime.AppDomainAppPath, "App_Data"))
-            Stored.WriteXml(Path.Combine(HttpRuntime.AppDomainAppPath, "App_Data", "stored.xml"), XmlWriteMode.WriteSchema)
+            Directory.CreateDirectory(Path.GetDirectoryName(StoredFile))
+            Stored.WriteXml(StoredFile, XmlWriteMode.WriteSchema)
         End SyncLock
         Message = String.Join("# ", lines)
         Return refused = 0
