@@ -120,6 +120,7 @@ Public Class uiUploadSalary
         ' cancelled dialog. This check stops that case before Excel starts.
         If filesDirectory.Trim = "" Then
             MessageBox.Show("Please Choose the excel files to be uploaded", "Confirmation")
+            Me.Cursor = Cursors.Arrow
             Exit Function
         End If
 
@@ -143,11 +144,16 @@ Public Class uiUploadSalary
 
             ' Writes a shared copy beside the source file under the getfiles name. The file the
             ' user picked is left as it was.
-            pubExcelReadonly.SaveAs(getfiles(filesDirectory), Excel.XlSaveAsAccessMode.xlShared)
+            pubExcelReadonly.SaveAs(getfiles(filesDirectory), AccessMode:=Excel.XlSaveAsAccessMode.xlShared)
 
 
-        Catch
-
+        Catch ex As Exception
+            ' Without the sheet there is nothing to read, so the error is shown and the upload stops.
+            If objSheet Is Nothing Then
+                MessageBox.Show(ex.Message, mUiName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Me.Cursor = Cursors.Arrow
+                Exit Function
+            End If
         Finally
 
         End Try
@@ -196,14 +202,25 @@ Public Class uiUploadSalary
         data_temp.Tables.Add(data_table)
         process = 0
 
+        ' Requires exactly 3 columns, with the first named nik and the second value, trimmed and
+        ' in any case. It also needs at least one data row. The third column's name is not
+        ' checked.
+        If ValidateDatatable(data_table) = False Then
+            Me.Cursor = Cursors.Arrow
+            Exit Function
+        End If
+
+        ' Only this file's rows are listed.
+        DgvSalary.Rows.Clear()
+        Dgvupload.Rows.Clear()
+
         Dim ii As Integer
         For ii = 0 To data_table.Rows.Count - 1
             index = index + 1
-            ' These lookups run before ValidateDatatable, so a sheet without nik, value or
-            ' description headers throws here rather than getting the format message.
-            nik = data_table.Rows(ii).Item("nik").ToString()
-            value = data_table.Rows(ii).Item("value").ToString()
-            description = data_table.Rows(ii).Item("description").ToString()
+            ' The layout has been checked, so nik, value and description are read by position.
+            nik = data_table.Rows(ii).Item(0).ToString()
+            value = data_table.Rows(ii).Item(1).ToString()
+            description = data_table.Rows(ii).Item(2).ToString()
             DataFillFromCache(dtSalary, "empEmployeeSalary_SelectEmployee", nik, "")
             ' A jumlah of 0 from the employee lookup sends the row to the not-found grid. Any
             ' other count lists it as found.
@@ -237,8 +254,7 @@ Public Class uiUploadSalary
         Dim a As Integer
         a = Dgvupload.Rows.Count
 
-        ' Once columns exist, this count includes the grid's blank new row, because
-        ' AllowUserToAddRows keeps its default.
+        ' The grid keeps no blank new row (see Load), so this is the number of NIKs not found.
         If Not (a = 0) Then
             Dim notif As DialogResult = MessageBox.Show("Terdapat data yang beda" & _
                                                CStr(a) & "", "Information", MessageBoxButtons.OKCancel)
@@ -248,14 +264,6 @@ Public Class uiUploadSalary
         End If
 
         data_temp.Tables(0).TableName = "DataSalary"
-
-        ' Requires exactly 3 columns, with the first named nik and the second value, trimmed and
-        ' in any case. It also needs at least one data row. The third column's name is not
-        ' checked.
-        If ValidateDatatable(data_table) = False Then
-            Exit Function
-        End If
-
 
         Try
             fLoadingIndicator.Show()
@@ -287,8 +295,11 @@ Public Class uiUploadSalary
             If message <> "" Then
                 ' The thread's message uses "# " as its line separator.
                 message = message.Replace("# ", vbNewLine)
+                ' The message tells what failed, so it is shown in place of the finish notice.
+                MessageBox.Show(message, "Error Upload")
+            Else
+                MessageBox.Show("Upload Data Salary is Finished", "Confirmation")
             End If
-            MessageBox.Show("Upload Data Salary is Finished", "Confirmation")
 
         Catch
             MessageBox.Show("Error when upload data Salary", "Error Upload")
@@ -393,6 +404,7 @@ Public Class uiUploadSalary
         ' Upload stays disabled until a component is selected and a file is chosen. btn_Select and
         ' btn_browse each enable it once the other value is present.
         btn_Upload.Enabled = False
+        Dgvupload.AllowUserToAddRows = False
     End Sub
 
     Private Sub btn_browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_browse.Click
@@ -414,9 +426,9 @@ Public Class uiUploadSalary
         Dim pathfiles As String
         pathfiles = ""
 
-        ' Every ".xls" in the path is replaced. For example, "D:\pay\jan.xls" becomes
-        ' "D:\pay\jan_bak.xls", and "jan.xlsx" becomes "jan_bak.xlsx".
-        pathfiles = filename.Replace(".xls", "_bak.xls")
+        ' "_bak" goes before the file's extension, whatever it is. For example, "D:\pay\jan.xls"
+        ' becomes "D:\pay\jan_bak.xls", and "jan.CSV" becomes "jan_bak.CSV".
+        pathfiles = Path.Combine(Path.GetDirectoryName(filename), Path.GetFileNameWithoutExtension(filename) & "_bak" & Path.GetExtension(filename))
 
         Return pathfiles
     End Function

@@ -5,8 +5,8 @@ Imports System.Threading
 
 
 ''' <summary>
-''' This screen reads the first sheet of an Excel file, splits the NIKs into found and missing
-''' grids, checks the layout, then uploads on a background thread.
+''' This screen reads the first sheet of an Excel file, checks the layout, splits the NIKs into
+''' found and missing grids, then uploads on a background thread.
 ''' </summary>
 Public Class uiUploadbpjs
     Inherits uiBase
@@ -107,7 +107,13 @@ Public Class uiUploadbpjs
             ' object.
             Wbk.SaveAs(getfiles(filesDirectory))
 
-        Catch
+        Catch ex As Exception
+            ' Without the sheet there is nothing to read, so the error is shown and the upload stops.
+            If Sheet Is Nothing Then
+                MessageBox.Show(ex.Message, mUiName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Me.Cursor = Cursors.Arrow
+                Exit Function
+            End If
         Finally
 
         End Try
@@ -157,14 +163,25 @@ Public Class uiUploadbpjs
 
         Dim count As Integer
         count = 0
+
+        ' The layout check needs exactly three columns. The first must be named "nik" and the
+        ' second "value", both trimmed and case-insensitive. The third name is not checked, and
+        ' there must be at least one data row.
+        If ValidateDatatable(myDataTable) = False Then
+            Me.Cursor = Cursors.Arrow
+            Exit Function
+        End If
+
+        ' Only this file's rows are listed.
+        DgvSalary.Rows.Clear()
+        Dgvupload.Rows.Clear()
+
         For i = 0 To myDataTable.Rows.Count - 1
             totalrecord = totalrecord + 1
-            ' These lookups require headers named nik, value and description. They run before
-            ' ValidateDatatable, so a sheet without one of them fails here rather than with the
-            ' format message.
-            dt_NIK = myDataTable.Rows(i).Item("nik").ToString
-            nilai = myDataTable.Rows(i).Item("value").ToString
-            dt_desc = myDataTable.Rows(i).Item("description").ToString
+            ' The layout has been checked, so nik, value and description are read by position.
+            dt_NIK = myDataTable.Rows(i).Item(0).ToString
+            nilai = myDataTable.Rows(i).Item(1).ToString
+            dt_desc = myDataTable.Rows(i).Item(2).ToString
 
             DataFillFromCache(mydatatable_bak, "empEmployeeSalary_SelectEmployee", dt_NIK, "")
 
@@ -213,8 +230,8 @@ Public Class uiUploadbpjs
         Dim Count_upload, Count_butuh_upload, Count_belum_upload As Integer
         Count_upload = Dgvupload.Rows.Count
 
-        ' Dgvupload gets columns only when some NIK was missing, so the count is zero only if
-        ' every NIK was found.
+        ' Dgvupload lists only the NIKs not found and keeps no blank new row (see Load), so this is
+        ' their number.
         If Count_upload <> 0 Then
             Dim result_quest As DialogResult
 
@@ -227,13 +244,6 @@ Public Class uiUploadbpjs
 
         ' The table is named before the dataset is handed to the worker thread.
         myDataSet.Tables(0).TableName = "DataSalary"
-
-        ' The layout check needs exactly three columns. The first must be named "nik" and the
-        ' second "value", both trimmed and case-insensitive. The third name is not checked, and
-        ' there must be at least one data row.
-        If ValidateDatatable(myDataTable) = False Then
-            Exit Function
-        End If
 
         Dim Text_Progress As String = ""
         Try
@@ -267,9 +277,11 @@ Public Class uiUploadbpjs
             If message <> "" Then
                 ' Each "# " separator sent back by the worker becomes a line break.
                 message = message.Replace("# ", vbCrLf)
+                ' The message tells what failed, so it is shown in place of the finish notice.
+                MessageBox.Show(message, "Error Upload")
+            Else
+                MessageBox.Show("Upload Data BPJS is Finished", "Confirmation")
             End If
-
-            MessageBox.Show("Upload Data BPJS is Finished", "Confirmation")
         Catch
 
             MessageBox.Show("Error when upload data BPJS", "Error Upload")
@@ -383,6 +395,7 @@ Public Class uiUploadbpjs
         Me.wsDataset.Url = ServiceUrl
         ' Upload stays disabled until a file has been browsed for.
         btn_Upload.Enabled = False
+        Dgvupload.AllowUserToAddRows = False
 
     End Sub
 
@@ -399,13 +412,13 @@ Public Class uiUploadbpjs
     End Sub
 
     ''' <summary>
-    ''' Every ".xls" in the path is replaced, including in folder names. For example,
-    ''' "D:\bpjs\jan.xls" becomes "D:\bpjs\jan_bak.xls", and "jan.xlsx" becomes "jan_bak.xlsx".
+    ''' "_bak" goes before the file's extension, whatever it is; folder names are kept. For
+    ''' example, "D:\bpjs\jan.xls" becomes "D:\bpjs\jan_bak.xls", and "jan.CSV" becomes "jan_bak.CSV".
     ''' </summary>
     Private Function getfiles(ByVal filename As String) As String
         Dim newfilename As String = ""
 
-        newfilename = filename.Replace(".xls", "_bak.xls")
+        newfilename = Path.Combine(Path.GetDirectoryName(filename), Path.GetFileNameWithoutExtension(filename) & "_bak" & Path.GetExtension(filename))
 
         Return newfilename
 

@@ -120,16 +120,16 @@ Public Class UploadTests
     <Test>
     Public Sub SalaryUpload_SplitsFoundAndMissing_AndStoresTheKnownRows()
         Dim salary As uiUploadSalary = Open()
-        Dim file As String = Path.Combine(Folder, "salary.xlsx")
+        Dim file As String = Path.Combine(Folder, "salary.XLSX")
         IO.File.Copy(Path.Combine(TestContext.CurrentContext.TestDirectory, "data", "salary.xlsx"), file)
         SelectComponent("Tunjangan Jabatan", "OK")
         Browse(file)
         salary.btn_Upload.PerformClick()
 
-        Assert.That(Modals.Seen, [Is].EqualTo({"Error in close Excell", "Data karyawan dengan NIK No : 9999 tidak ada", "Terdapat data yang beda2", "Upload Data Salary is Finished"}))
+        Assert.That(Modals.Seen, [Is].EqualTo({"Error in close Excell", "Data karyawan dengan NIK No : 9999 tidak ada", "Terdapat data yang beda1", "NIK 9999 refused: unknown NIK"}))
         Assert.That(Rows(salary.DgvSalary), [Is].EqualTo({"1001=5,000,000", "1002=750,000"}))
         Assert.That(Rows(salary.Dgvupload), [Is].EqualTo({"9999=1,000,000"}))
-        Assert.That(ServiceMessage(), [Is].EqualTo("NIK 1001 stored: 5000000" & vbNewLine & "NIK 1002 stored: 750000" & vbNewLine & "NIK 9999 refused: unknown NIK"))
+        Assert.That(IO.File.Exists(Path.Combine(Folder, "salary_bak.XLSX")), [Is].True)
         Assert.That({Stored("Salary", "1001", "TJ"), Stored("Salary", "1002", "TJ"), Stored("Salary", "9999", "TJ")}, [Is].EqualTo({"5000000", "750000", Nothing}))
     End Sub
 
@@ -151,17 +151,19 @@ Public Class UploadTests
         Browse(Sheet("nik,value,description", "1003,""" & Date.Now.Ticks & """,x", "8888,1,y"))
         salary.btn_Upload.PerformClick()
 
-        Assert.That(Modals.Seen.Last(), [Is].EqualTo("Terdapat data yang beda2"))
+        Assert.That(Modals.Seen.Last(), [Is].EqualTo("Terdapat data yang beda1"))
         Assert.That(Stored("Salary", "1003", "LB"), [Is].EqualTo(before))
     End Sub
 
     <TestCase("", "nik,value,description,extra", "Count of Column is not same")>
     <TestCase("", "value,nik,description", "Column 1 has not same name")>
     <TestCase("", "nik,description,value", "Column 2 has not same name")>
+    <TestCase("", "nomor,value,description", "Column 1 has not same name")>
     <TestCase("", "", "No Data that will be uploaded")>
     <TestCase("bpjs", "nik,value,description,extra", "Count of Column is not same")>
     <TestCase("bpjs", "value,nik,description", "Column 1 has not same name")>
     <TestCase("bpjs", "nik,description,value", "Column 2 has not same name")>
+    <TestCase("bpjs", "nik,nilai,description", "Column 2 has not same name")>
     <TestCase("bpjs", "", "No Data that will be uploaded")>
     Public Sub LayoutCheck_RefusesTheSheetBeforeAnyUpload(ByVal screenArgument As String, ByVal header As String, ByVal refusal As String)
         Open(screenArgument)
@@ -185,21 +187,36 @@ Public Class UploadTests
     Public Sub BpjsUpload_StoresTheKnownRowsAsBpjsAmounts()
         Dim bpjs As uiUploadbpjs = Open("bpjs")
         Dim amount As Long = Date.Now.Ticks Mod 1000000
-        Browse(Sheet("nik,value,description", "1002,""" & amount.ToString("#,##0") & """,BPJS", "7777,100,BPJS"))
+        Browse(Sheet("nik,value,keterangan", "1002,""" & amount.ToString("#,##0") & """,BPJS"))
         bpjs.btn_Upload.PerformClick()
 
-        Assert.That(Modals.Seen.Skip(1), [Is].EqualTo({"Data karyawan dengan NIK No : 7777 tidak ada", "Terdapat data yang beda2", "Upload Data BPJS is Finished"}))
-        Assert.That({Stored("Bpjs", "1002"), Stored("Bpjs", "7777")}, [Is].EqualTo({amount.ToString(), Nothing}))
+        Assert.That(Modals.Seen.Skip(1), [Is].EqualTo({"Upload Data BPJS is Finished"}))
+        Assert.That(Stored("Bpjs", "1002"), [Is].EqualTo(amount.ToString()))
+        Assert.That(IO.File.Exists(Path.Combine(Folder, "sheet_bak.csv")), [Is].True)
+    End Sub
+
+    <TestCase("")>
+    <TestCase("bpjs")>
+    Public Sub Upload_OfAFileThatIsNoWorkbook_ShowsTheErrorAndStops(ByVal screenArgument As String)
+        Open(screenArgument)
+        If screenArgument = "" Then SelectComponent("Gaji Pokok", "OK")
+        Dim file As String = Path.Combine(Folder, "notes.xls")
+        IO.File.WriteAllText(file, "no workbook")
+        Browse(file)
+        Control("btn_Upload").PerformClick()
+
+        Assert.That(Modals.Seen.Count, [Is].EqualTo(1))
+        Assert.That(Modals.Seen, Has.None.Contains("Finished"))
     End Sub
 
     <Test>
-    Public Sub Upload_WhenTheServiceFails_EndsTheWaitWithTheErrorAsMessage()
+    Public Sub Upload_WhenTheServiceFails_EndsTheWaitAndShowsTheError()
         Dim bpjs As uiUploadbpjs = Open("bpjs")
         bpjs.wsDataset.Url = "http://localhost:1/wsSalary.asmx"
         Browse(Sheet("nik,value,description", "1001,1,x"))
         bpjs.btn_Upload.PerformClick()
 
-        Assert.That(Modals.Seen.Last(), [Is].EqualTo("Upload Data BPJS is Finished"))
-        Assert.That(ServiceMessage(), [Is].Not.Empty.And.Not.Contains("stored"))
+        Assert.That(ServiceMessage(), [Is].Not.Empty)
+        Assert.That(Modals.Seen.Last(), [Is].EqualTo(ServiceMessage()))
     End Sub
 End Class

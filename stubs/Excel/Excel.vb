@@ -73,7 +73,9 @@ Public Class Workbook
     End Function
 
     ' Nothing in the workbook is changed here, so its file is written again under the new name.
-    Public Sub SaveAs(ByVal Filename As Object, Optional ByVal FileFormat As Object = Nothing)
+    ' There is no converter, so another file format is refused, and no sharing to set up.
+    Public Sub SaveAs(ByVal Filename As Object, Optional ByVal FileFormat As Object = Nothing, Optional ByVal AccessMode As XlSaveAsAccessMode = XlSaveAsAccessMode.xlNoChange)
+        If FileFormat IsNot Nothing Then Throw New NotSupportedException("The stand-in writes a workbook only in its own format.")
         Dim target As String = Path.GetFullPath(Filename)
         If target <> mFileName Then File.Copy(mFileName, target, True)
         mFileName = target

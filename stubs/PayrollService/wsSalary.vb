@@ -73,7 +73,8 @@ Public Class wsSalary
     ''' <summary>
     ''' Stores each row of DataSalary (nik, value, description) as the employee's amount in table,
     ''' for component_id when there is one. Rows with an unknown NIK or component, or a value that
-    ''' can't be read, are refused. Message lists what was stored and refused, lines joined by "# ".
+    ''' can't be read, are refused. Message lists the refused rows, lines joined by "# ", and is empty
+    ''' when every row was stored.
     ''' </summary>
     Private Shared Function Store(ByVal upload As DataSet, ByVal table As DataTable, ByVal component_id As String, ByRef Message As String) As Boolean
         Dim lines As New List(Of String)
@@ -107,7 +108,6 @@ Public Class wsSalary
                     table.Rows.Add(saved)
                 End If
                 saved("amount") = amount
-                lines.Add("NIK " & nik & " stored: " & amount.ToString(CultureInfo.InvariantCulture))
             Next
             Directory.CreateDirectory(Path.GetDirectoryName(StoredFile))
             Stored.WriteXml(StoredFile, XmlWriteMode.WriteSchema)
