@@ -78,7 +78,6 @@ Public Class wsSalary
     ''' </summary>
     Private Shared Function Store(ByVal upload As DataSet, ByVal table As DataTable, ByVal component_id As String, ByRef Message As String) As Boolean
         Dim lines As New List(Of String)
-        Dim refused As Integer
         SyncLock Stored
             For Each row As DataRow In upload.Tables("DataSalary").Rows
                 Dim nik As String = row("nik").ToString()
@@ -92,7 +91,6 @@ Public Class wsSalary
                     problem = "unreadable value " & row("value").ToString()
                 End If
                 If problem <> "" Then
-                    refused += 1
                     lines.Add("NIK " & nik & " refused: " & problem)
                     Continue For
                 End If
@@ -113,6 +111,6 @@ Public Class wsSalary
             Stored.WriteXml(StoredFile, XmlWriteMode.WriteSchema)
         End SyncLock
         Message = String.Join("# ", lines)
-        Return refused = 0
+        Return lines.Count = 0
     End Function
 End Class
