@@ -79,7 +79,6 @@ Public Class uiUploadSalary
     Private Function Upload_salary() As Boolean
 
         ''BUKA FILE
-        Dim allrows As Microsoft.Office.Interop.Excel.Sheets
 
         Dim data_temp As DataSet
         Dim data_row As DataRow
@@ -315,9 +314,6 @@ Public Class uiUploadSalary
 
         Dim TANGGAL As String
         Dim TAHUN As String
-        Dim message As String = ""
-        Dim errUIControlCollection As Windows.Forms.DataGridViewSelectedRowCollection = Nothing
-        Dim PERIODE As Boolean = False
 
 
         Try

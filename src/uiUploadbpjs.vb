@@ -61,14 +61,9 @@ Public Class uiUploadbpjs
     Private Function Upload_salary() As Boolean
         Dim i As Integer
         Dim totalrecord As Integer = 0
-        Dim NIK As String
-        Dim msgText As String
         Dim lastCol As Integer
         Dim lastRow As Integer
-        Dim filename As String
-        Dim mrow As Integer
-        Dim PayrollPeriod As String
-        Dim salaryTable, mydatatable_bak As New DataTable
+        Dim mydatatable_bak As New DataTable
         Dim nilai As String
 
 
@@ -82,13 +77,11 @@ Public Class uiUploadbpjs
 
         End If
 
-        Dim FILE_NAME As String = ""
-
         Dim xlApp As excel.Application
         Dim Wbk As excel.Workbook
         Dim Sheet As excel.Worksheet
 
-        Dim dt_NIK, dt_desc, DataTableName As String
+        Dim dt_NIK, dt_desc As String
         Dim myDataSet As New DataSet
         Dim myDataTable As New DataTable
         Dim myRange As excel.Range
@@ -227,7 +220,7 @@ Public Class uiUploadbpjs
 
 
 
-        Dim Count_upload, Count_butuh_upload, Count_belum_upload As Integer
+        Dim Count_upload As Integer
         Count_upload = Dgvupload.Rows.Count
 
         ' Dgvupload lists only the NIKs not found and keeps no blank new row (see Load), so this is
@@ -301,16 +294,10 @@ Public Class uiUploadbpjs
     ''' </summary>
     Private Function uiposting_FormError() As Boolean
         Dim tempMsg As String
-        Dim tempCheckedRows As DataGridViewSelectedRowCollection = Nothing
-        Dim Key As String
         Dim temp As Boolean
 
         Const VALIDATION_NOT_PASSED As Boolean = True
         Const VALIDATION_PASSED As Boolean = False
-
-        Dim ErrNumber As Integer
-        Dim ErrMask As String
-        Dim ErrMessage As String
 
         Try
             tempMsg = ""
