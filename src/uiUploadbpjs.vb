@@ -139,14 +139,10 @@ Public Class uiUploadbpjs
         Try
 
 
-            Dim excelApp As excel.Application = CType(xlApp, excel.Application)
-
-            Dim m_iExcelAppHandle As Integer = CType(excelApp.Application.Hwnd, Integer)
-
             ' Excel is ended by killing the process that owns its main window, not by Quit. This
             ' must stay after the cell-reading loops, because every Sheet.Cells call goes through
             ' that process.
-            KillProcessByMainWindowHwnd(m_iExcelAppHandle)
+            KillProcessByMainWindowHwnd(xlApp.Application.Hwnd)
         Catch
             MessageBox.Show("Error in close Excell")
         End Try
@@ -486,11 +482,8 @@ Public Class uiUploadbpjs
 
     End Sub
 
-    ''' <summary>
-    ''' Any nonzero service result becomes True, for example 0 gives False and 2 gives True.
-    ''' </summary>
     Private Function Getpayroll(ByVal tahun As String, ByVal bulan As String) As Boolean
-        Return CInt(wsDataset.Getpayroll(tahun, bulan))
+        Return wsDataset.Getpayroll(tahun, bulan)
     End Function
 
 End Class
