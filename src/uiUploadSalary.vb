@@ -82,7 +82,7 @@ Public Class uiUploadSalary
 
         Dim data_temp As DataSet
         Dim data_row As DataRow
-        Dim dtSalary As New DataTable
+        Dim dtEmployee As New DataTable
         Dim data_table As DataTable
 
 
@@ -103,7 +103,7 @@ Public Class uiUploadSalary
 
         'baru
         Dim ExcelObj As Microsoft.Office.Interop.Excel.Application
-        Dim pubExcelReadonly As Microsoft.Office.Interop.Excel.Workbook
+        Dim objWorkbook As Microsoft.Office.Interop.Excel.Workbook
         Dim objSheet As Microsoft.Office.Interop.Excel.Worksheet
         Dim iRow As Integer
         Dim iCol2 As Integer
@@ -113,7 +113,7 @@ Public Class uiUploadSalary
         Cursor = Cursors.WaitCursor
 
         index = 0
-        dtSalary = New DataTable
+        dtEmployee = New DataTable
         data_table = New DataTable
         ' Upload can be enabled with no file chosen, because browse enables it even after a
         ' cancelled dialog. This check stops that case before Excel starts.
@@ -131,11 +131,11 @@ Public Class uiUploadSalary
 
         Try
             ExcelObj = New Microsoft.Office.Interop.Excel.Application()
-            pubExcelReadonly = ExcelObj.Workbooks.Open(filesDirectory, 0, False)
+            objWorkbook = ExcelObj.Workbooks.Open(filesDirectory, 0, False)
 
-            pubExcelReadonly.ReadOnlyRecommended = False
+            objWorkbook.ReadOnlyRecommended = False
 
-            objSheet = pubExcelReadonly.Worksheets(1)
+            objSheet = objWorkbook.Worksheets(1)
 
             numColumns = objSheet.UsedRange.Columns.Count
             numRows = objSheet.UsedRange.Rows.Count
@@ -143,7 +143,7 @@ Public Class uiUploadSalary
 
             ' Writes a shared copy beside the source file under the getfiles name. The file the
             ' user picked is left as it was.
-            pubExcelReadonly.SaveAs(getfiles(filesDirectory), AccessMode:=Excel.XlSaveAsAccessMode.xlShared)
+            objWorkbook.SaveAs(getfiles(filesDirectory), AccessMode:=Excel.XlSaveAsAccessMode.xlShared)
 
 
         Catch ex As Exception
@@ -220,10 +220,10 @@ Public Class uiUploadSalary
             nik = data_table.Rows(ii).Item(0).ToString()
             value = data_table.Rows(ii).Item(1).ToString()
             description = data_table.Rows(ii).Item(2).ToString()
-            DataFillFromCache(dtSalary, "empEmployeeSalary_SelectEmployee", nik, "")
+            DataFillFromCache(dtEmployee, "empEmployeeSalary_SelectEmployee", nik, "")
             ' A jumlah of 0 from the employee lookup sends the row to the not-found grid. Any
             ' other count lists it as found.
-            If dtSalary.Rows(0).Item("jumlah") = 0 Then
+            If dtEmployee.Rows(0).Item("jumlah") = 0 Then
                 MsgBox("Data karyawan dengan NIK No : " & nik & " tidak ada")
                 process = process + 1
                 Dgvupload.ColumnCount = 2
@@ -250,13 +250,13 @@ Public Class uiUploadSalary
         Me.Cursor = Cursors.Arrow
         Label3.Enabled = True
 
-        Dim a As Integer
-        a = Dgvupload.Rows.Count
+        Dim Count_upload As Integer
+        Count_upload = Dgvupload.Rows.Count
 
         ' The grid keeps no blank new row (see Load), so this is the number of NIKs not found.
-        If Not (a = 0) Then
+        If Not (Count_upload = 0) Then
             Dim notif As DialogResult = MessageBox.Show("Terdapat data yang beda" & _
-                                               CStr(a) & "", "Information", MessageBoxButtons.OKCancel)
+                                               CStr(Count_upload) & "", "Information", MessageBoxButtons.OKCancel)
             If notif = Windows.Forms.DialogResult.Cancel Then
                 Exit Function
             End If

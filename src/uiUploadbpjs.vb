@@ -63,7 +63,7 @@ Public Class uiUploadbpjs
         Dim totalrecord As Integer = 0
         Dim lastCol As Integer
         Dim lastRow As Integer
-        Dim mydatatable_bak As New DataTable
+        Dim dtEmployee As New DataTable
         Dim nilai As String
 
 
@@ -123,14 +123,14 @@ Public Class uiUploadbpjs
         Next
 
         For m_row = 2 To row_count
-            Dim row As Int32
+            Dim m_col As Int32
             Dim col_row As DataRow = myDataTable.NewRow()
 
-            For row = 1 To col_count
+            For m_col = 1 To col_count
                 ' Range.Text is the cell's displayed text, so number formatting applies and every
                 ' value is stored as a string.
-                myRange = Sheet.Cells(m_row, row)
-                col_row(row - 1) = myRange.Text
+                myRange = Sheet.Cells(m_row, m_col)
+                col_row(m_col - 1) = myRange.Text
             Next
             myDataTable.Rows.Add(col_row)
         Next
@@ -172,12 +172,12 @@ Public Class uiUploadbpjs
             nilai = myDataTable.Rows(i).Item(1).ToString
             dt_desc = myDataTable.Rows(i).Item(2).ToString
 
-            DataFillFromCache(mydatatable_bak, "empEmployeeSalary_SelectEmployee", dt_NIK, "")
+            DataFillFromCache(dtEmployee, "empEmployeeSalary_SelectEmployee", dt_NIK, "")
 
 
             ' Only the first row's jumlah is read, and zero means the NIK is unknown. The row is
             ' only listed in Dgvupload; it stays in myDataTable.
-            If mydatatable_bak.Rows(0).Item("jumlah") = 0 Then
+            If dtEmployee.Rows(0).Item("jumlah") = 0 Then
                 MsgBox("Data karyawan dengan NIK No : " & dt_NIK & " tidak ada")
                 count = count + 1
 
