@@ -419,14 +419,9 @@ Public Class uiUploadSalary
     End Sub
 
     Private Function getfiles(ByVal filename As String) As String
-        Dim pathfiles As String
-        pathfiles = ""
-
         ' "_bak" goes before the file's extension, whatever it is. For example, "D:\pay\jan.xls"
         ' becomes "D:\pay\jan_bak.xls", and "jan.CSV" becomes "jan_bak.CSV".
-        pathfiles = Path.Combine(Path.GetDirectoryName(filename), Path.GetFileNameWithoutExtension(filename) & "_bak" & Path.GetExtension(filename))
-
-        Return pathfiles
+        Return Path.Combine(Path.GetDirectoryName(filename), Path.GetFileNameWithoutExtension(filename) & "_bak" & Path.GetExtension(filename))
     End Function
 
 

@@ -399,11 +399,7 @@ Public Class uiUploadbpjs
     ''' example, "D:\bpjs\jan.xls" becomes "D:\bpjs\jan_bak.xls", and "jan.CSV" becomes "jan_bak.CSV".
     ''' </summary>
     Private Function getfiles(ByVal filename As String) As String
-        Dim newfilename As String = ""
-
-        newfilename = Path.Combine(Path.GetDirectoryName(filename), Path.GetFileNameWithoutExtension(filename) & "_bak" & Path.GetExtension(filename))
-
-        Return newfilename
+        Return Path.Combine(Path.GetDirectoryName(filename), Path.GetFileNameWithoutExtension(filename) & "_bak" & Path.GetExtension(filename))
 
     End Function
 
